@@ -37,6 +37,8 @@ Public Class frmmode
         rs.Close()
     End Sub
     Private Sub getconn()
+        con = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & application_path() & "\Examsim.mdb")
+        con.Open()
     End Sub
 
 

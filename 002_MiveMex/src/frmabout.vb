@@ -1,0 +1,3 @@
+Public Class frmabout
+
+End Class

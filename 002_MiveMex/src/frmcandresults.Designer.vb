@@ -1,0 +1,13 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmcandresults
+    Inherits System.Windows.Forms.Form
+
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.SuspendLayout()
+        Me.ClientSize = New System.Drawing.Size(600, 400)
+        Me.Name = "frmcandresults"
+        Me.Text = "Saved Results"
+        Me.ResumeLayout(False)
+    End Sub
+End Class

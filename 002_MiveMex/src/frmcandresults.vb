@@ -1,0 +1,3 @@
+Public Class frmcandresults
+
+End Class

@@ -1,0 +1,3 @@
+Public Class frmexam
+
+End Class

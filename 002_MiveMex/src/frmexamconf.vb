@@ -1,0 +1,3 @@
+Public Class frmexamconf
+
+End Class

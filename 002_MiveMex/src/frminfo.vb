@@ -1,0 +1,3 @@
+Public Class frminfo
+
+End Class

@@ -1,0 +1,13 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmsettings
+    Inherits System.Windows.Forms.Form
+
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.SuspendLayout()
+        Me.ClientSize = New System.Drawing.Size(600, 400)
+        Me.Name = "frmsettings"
+        Me.Text = "Learn Mode Settings"
+        Me.ResumeLayout(False)
+    End Sub
+End Class

@@ -1,0 +1,3 @@
+Public Class frmsettings
+
+End Class

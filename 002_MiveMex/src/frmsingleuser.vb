@@ -1,0 +1,3 @@
+Public Class frmsingleuser
+
+End Class
