@@ -30,3 +30,35 @@ Friend Module Dialogs
         Return seen
     End Function
 End Module
+
+''' <summary>
+''' Runs a test's steps on a thread of their own, as a program's own run: its default forms (My.Forms)
+''' and message queue are new, and Application.Exit there ends no other test's forms.
+''' </summary>
+Friend Module Program
+    Sub Run(ByVal steps As Action)
+        Dim failure As Exception = Nothing
+        Dim thread As New Threading.Thread(
+            Sub()
+                Try
+                    steps()
+                Catch ex As Exception
+                    failure = ex
+                End Try
+            End Sub)
+        thread.SetApartmentState(Threading.ApartmentState.STA)
+        thread.Start()
+        thread.Join()
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    ''' <summary>What the stand-ins for other programs said they were asked, waiting for them a while.</summary>
+    Function StandInsSaid(ByVal expected As String) As String
+        Dim log As String = Environment.GetEnvironmentVariable("STUBS_LOG")
+        For tries As Integer = 1 To 50
+            If IO.File.Exists(log) AndAlso IO.File.ReadAllText(log).Contains(expected) Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Return If(IO.File.Exists(log), IO.File.ReadAllText(log), "")
+    End Function
+End Module

@@ -1,19 +1,23 @@
 Public Class StartTests
     <Fact>
     Public Sub RegistrationOpensOnDemoWithOnlineRequestEnabled()
-        Dim reg = Registration.My.MyProject.Forms.frmReg
-        reg.Show()
-        Assert.True(reg.optDemo.Checked)
-        Assert.True(reg.cmdActivate.Enabled)
-        reg.Dispose()
+        Program.Run(
+            Sub()
+                Dim reg = Registration.My.MyProject.Forms.frmReg
+                reg.Show()
+                Assert.True(reg.optDemo.Checked)
+                Assert.True(reg.cmdActivate.Enabled)
+            End Sub)
     End Sub
 
     <Fact>
     Public Sub ModeShowsTheExamNameAndOneButtonPerExam()
-        Dim mode As New MiveMex.frmmode
-        mode.Show()
-        Assert.Equal("Security+ Practice Tests", mode.grpmode.Text)
-        Assert.Equal({"Exam1", "Exam2", "Exam3", "Final Exam"}, mode.grpselexam.Controls.Cast(Of Control).Select(Function(c) c.Text))
-        mode.Dispose()
+        Program.Run(
+            Sub()
+                Dim mode As New MiveMex.frmmode
+                mode.Show()
+                Assert.Equal("Security+ Practice Tests", mode.grpmode.Text)
+                Assert.Equal({"Exam1", "Exam2", "Exam3", "Final Exam"}, mode.grpselexam.Controls.Cast(Of Control).Select(Function(c) c.Text))
+            End Sub)
     End Sub
 End Class
