@@ -1,6 +1,7 @@
 ''' <summary>
-''' Answers the message boxes that a step shows, as a user would: a WinForms timer looks for them
-''' among the open forms while the step waits on one, records "caption: text" and gives the answer.
+''' Answers the message boxes and dialogs that a step shows, as a user would: a WinForms timer looks
+''' for them among the open forms while the step waits on one, records "caption: text" (a dialog's
+''' caption alone) and gives the answer.
 ''' </summary>
 Friend Module Dialogs
     Private ReadOnly textField As Reflection.FieldInfo = GetType(MessageBox).Assembly _
@@ -14,8 +15,8 @@ Friend Module Dialogs
         AddHandler timer.Tick,
             Sub()
                 For Each f As Form In Application.OpenForms
-                    If f.GetType() Is textField.DeclaringType AndAlso f.Visible AndAlso answered.Add(f) Then
-                        seen.Add(f.Text & ": " & CStr(textField.GetValue(f)))
+                    If f.Modal AndAlso f.Visible AndAlso answered.Add(f) Then
+                        seen.Add(If(f.GetType() Is textField.DeclaringType, f.Text & ": " & CStr(textField.GetValue(f)), f.Text))
                         f.DialogResult = If(seen.Count <= answers.Length, answers(seen.Count - 1), DialogResult.OK)
                         Exit For
                     End If
