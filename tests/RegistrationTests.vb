@@ -104,57 +104,56 @@ Public Class RegistrationTests
             End Sub)
     End Sub
 
-    <Fact>
-    Public Sub OnlineRequestWritesTheProductIdIntoThePageAndOpensIt()
+    ''' <summary>Runs the steps as a program's run, then puts back the online activation page that frmReg rewrites.</summary>
+    Private Shared Sub RunKeepingThePage(ByVal steps As Action(Of String))
         Dim page As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "OnlineActivation.html")
         Dim shipped As String = IO.File.ReadAllText(page)
         Try
-            Program.Run(
-                Sub()
-                    Dim reg = MyProject.Forms.frmReg
-                    reg.Show()
-                    Assert.Empty(Dialogs.Answer(Sub() reg.cmdActivate.PerformClick()))
-                    Dim written As String = IO.File.ReadAllText(page)
-                    Assert.Contains("""productid"" value=" & reg.GetProdID() & " size=""30""", written)
-                    Assert.Contains("""nameofhost"" value=" & Net.Dns.GetHostName(), written)
-                    Assert.True(MyProject.Forms.frmEmail.Visible)
-                    Assert.False(reg.Visible)
-                End Sub)
+            Program.Run(Sub() steps(page))
         Finally
             IO.File.WriteAllText(page, shipped)
         End Try
     End Sub
 
     <Fact>
+    Public Sub OnlineRequestWritesTheProductIdIntoThePageAndOpensIt()
+        RunKeepingThePage(
+            Sub(page)
+                Dim reg = MyProject.Forms.frmReg
+                reg.Show()
+                Assert.Empty(Dialogs.Answer(Sub() reg.cmdActivate.PerformClick()))
+                Dim written As String = IO.File.ReadAllText(page)
+                Assert.Contains("""productid"" value=" & reg.GetProdID() & " size=""30""", written)
+                Assert.Contains("""nameofhost"" value=" & Net.Dns.GetHostName(), written)
+                Assert.True(MyProject.Forms.frmEmail.Visible)
+                Assert.False(reg.Visible)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub EmailPageTakesTheOrderAndPrintToFileWritesIt()
-        Dim page As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "OnlineActivation.html")
-        Dim shipped As String = IO.File.ReadAllText(page)
         IO.File.Delete(ProductCodeFile)
         IO.File.Delete(Environment.GetEnvironmentVariable("STUBS_LOG"))
-        Try
-            Program.Run(
-                Sub()
-                    Dim reg = MyProject.Forms.frmReg
-                    reg.Show()
-                    reg.cmdActivate.PerformClick()
-                    Dim email = MyProject.Forms.frmEmail
-                    Dim form = email.WebBrowser1
-                    Assert.Equal(reg.GetProdID(), form.Document.GetElementById("productid").GetAttribute("value"))
-                    Dim said = Dialogs.Answer(Sub() email.cmdPrintToFile.PerformClick())
-                    Assert.Equal({"Enter Order Reference Number: Please enter the Order Reference Number"}, said)
-                    Assert.False(IO.File.Exists(ProductCodeFile))
-                    form.Controls("Orderid").Text = "ORD-5531"
-                    form.Controls("email").Text = "jane.doe@mail.example"
-                    Dialogs.Answer(Sub() email.cmdPrintToFile.PerformClick(), DialogResult.Yes)
-                    Dim written As String = IO.File.ReadAllText(ProductCodeFile)
-                    For Each line In {"E-mail ID:jane.doe@mail.example", "Order Reference Number:ORD-5531", "Product ID:" & reg.GetProdID()}
-                        Assert.Contains(line & vbCrLf, written)
-                    Next
-                    Assert.Matches("notepad ran: .*User.ProductCode.txt", StandInsSaid("ProductCode.txt"))
-                End Sub)
-        Finally
-            IO.File.WriteAllText(page, shipped)
-        End Try
+        RunKeepingThePage(
+            Sub(page)
+                Dim reg = MyProject.Forms.frmReg
+                reg.Show()
+                reg.cmdActivate.PerformClick()
+                Dim email = MyProject.Forms.frmEmail
+                Dim form = email.WebBrowser1
+                Assert.Equal(reg.GetProdID(), form.Document.GetElementById("productid").GetAttribute("value"))
+                Dim said = Dialogs.Answer(Sub() email.cmdPrintToFile.PerformClick())
+                Assert.Equal({"Enter Order Reference Number: Please enter the Order Reference Number"}, said)
+                Assert.False(IO.File.Exists(ProductCodeFile))
+                form.Controls("Orderid").Text = "ORD-5531"
+                form.Controls("email").Text = "jane.doe@mail.example"
+                Dialogs.Answer(Sub() email.cmdPrintToFile.PerformClick(), DialogResult.Yes)
+                Dim written As String = IO.File.ReadAllText(ProductCodeFile)
+                For Each line In {"E-mail ID:jane.doe@mail.example", "Order Reference Number:ORD-5531", "Product ID:" & reg.GetProdID()}
+                    Assert.Contains(line & vbCrLf, written)
+                Next
+                Assert.Matches("notepad ran: .*User.ProductCode.txt", StandInsSaid("ProductCode.txt"))
+            End Sub)
     End Sub
 
     <Fact>
