@@ -51,6 +51,16 @@ Public Class MiveMexTests
                 Assert.True(Application.OpenForms.OfType(Of frmsettings).Single().Visible)
                 Assert.True(mode.IsDisposed)
             End Sub)
+        ' The menu's Learn Mode, with Exam Mode checked, chooses learn mode too.
+        Program.Run(
+            Sub()
+                Dim mode = Shown()
+                Dim settings As Integer = Application.OpenForms.OfType(Of frmsettings).Count()
+                mode.rdoexammode.PerformClick()
+                mode.mnulearnmode.PerformClick()
+                Assert.Equal(settings + 1, Application.OpenForms.OfType(Of frmsettings).Count())
+                Assert.False(MyProject.Forms.frmexam.Visible)
+            End Sub)
     End Sub
 
     <Fact>
@@ -233,6 +243,9 @@ Public Class MiveMexTests
                 Query("UPDATE AdminConfig SET Exams = 2")
                 mode.setdefcond_Examconf()
                 Assert.Equal({"Exam1", "Exam2", "Final Exam"}, ExamButtons(mode).Select(Function(b) b.Text))
+                Assert.Equal({"Exam1", "Exam2", "Final Exam"}, mode.mnuexammode.DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text))
+                mode.mnuexammode.DropDownItems(1).PerformClick()
+                Assert.Equal({4L, 5L, 6L}, Query("SELECT QuestId FROM QuestIds").Cast(Of Long)())
             End Sub)
     End Sub
 

@@ -64,6 +64,7 @@ Public Class frmmode
             rdolearnmode.Checked = True
         End If
         noofexams = CInt(rs.Item(4))
+        rs.Close()
         ' This must run before the buttons are built and before procto_loadnextform reads NofQues.
         validate_noofquesperexam(noofexams)
         ' rdoexam and rdofinalexam exist only after this call. The loops below and
@@ -80,6 +81,8 @@ Public Class frmmode
         ' results are available.
         If gblnmuser Then
             check_multiusercond()
+        ElseIf rdoexammode.Checked = True Then
+            enablerdobut_inexammode()
         Else
             enadisa_examsinlearnmode()
         End If
@@ -304,6 +307,7 @@ Public Class frmmode
             gintExamTime = CShort(rs.Item(2))
             gstrexamcode = rs.Item(6)
         End If
+        rs.Close()
 
         If rdolearnmode.Checked = True Then
             Dim simset As New frmsettings
@@ -379,6 +383,7 @@ Public Class frmmode
             grpselexam.Controls.Remove(rdoexam(ctr))
         Next
         grpselexam.Controls.Remove(rdofinalexam)
+        mnuexammode.DropDownItems.Clear()
     End Sub
     Public Sub setdefcond_Examconf()
         getconn()
@@ -412,6 +417,7 @@ Public Class frmmode
     End Sub
 
     Private Sub mnulearnmode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnulearnmode.Click
+        rdolearnmode.Checked = True
         butnext_Click(butnext, New System.EventArgs)
     End Sub
 
