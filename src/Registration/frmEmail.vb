@@ -297,8 +297,8 @@ Public Class frmEmail
         Dim lcid As Long ' The local info
         lcid = Locale.GetSystemDefaultLCID()
 
-        Dim Country = Locale.GetUserLocaleInfo(lcid, 4098)
-        Dim Language = Locale.GetUserLocaleInfo(lcid, 4097)
+        Dim Country = Locale.GetUserLocaleInfo(lcid, LOCALE_SENGCOUNTRY)
+        Dim Language = Locale.GetUserLocaleInfo(lcid, LOCALE_SENGLANGUAGE)
 
         Dim msg1 As String = "Please copy and paste the information below in to the e-mail body.Please mention the Subject of the mail as Request for Activation Key For ITIL Foundation"
 

@@ -8,13 +8,13 @@ Public Class frmPrint
         Dim w As String = TextBox1.Text
         Dim m As String = TextBox2.Text
         If w = "" Then
-            MsgBox("Please enter the Order reference Number", 0 + 0, "Enter Order Reference Number")
+            MsgBox("Please enter the Order reference Number", vbOKOnly, "Enter Order Reference Number")
         ElseIf Len(Trim(w)) > 30 Then
-            MsgBox("Order Reference Number cannot be greater than 30 digits", 0 + 0, "Invalide Order reference Number")
+            MsgBox("Order Reference Number cannot be greater than 30 digits", vbOKOnly, "Invalide Order reference Number")
         ElseIf lblPid.Text = w Then
-            MsgBox("Product id and Order Reference Number cannot be same", 0 + 0, "Invalid Order Reference Number")
+            MsgBox("Product id and Order Reference Number cannot be same", vbOKOnly, "Invalid Order Reference Number")
         ElseIf frmEmail.ValidateString(w) = False Then
-            MsgBox("Please check the Order Reference Number", 0 + 0, "Invalid Order Reference Number")
+            MsgBox("Please check the Order Reference Number", vbOKOnly, "Invalid Order Reference Number")
         Else
             Dim intlength As Integer
             Dim str1 As String
@@ -27,15 +27,15 @@ Public Class frmPrint
             ' Rejects a reference such as "1111": the length is 4 and the first character counts 4
             ' times.
             If intlength = intch Then
-                MsgBox("All characters in Order Reference Number cannot be same", 0 + 0, "Invalid order Reference Number")
+                MsgBox("All characters in Order Reference Number cannot be same", vbOKOnly, "Invalid order Reference Number")
             ElseIf m = "" Then
-                MsgBox("Please enter the E-mail id", 0 + 0, "Enter E-mail id")
+                MsgBox("Please enter the E-mail id", vbOKOnly, "Enter E-mail id")
             ElseIf Len(Trim(m)) < 8 Then
-                MsgBox("E-mail id cannot be less than 8 characters", 0 + 0, "Invalid E-mail id")
+                MsgBox("E-mail id cannot be less than 8 characters", vbOKOnly, "Invalid E-mail id")
             ElseIf Len(Trim(m)) > 60 Then
-                MsgBox("E-mail id cannot be greater than 60 characters", 0 + 0, "Invalid E-mail")
+                MsgBox("E-mail id cannot be greater than 60 characters", vbOKOnly, "Invalid E-mail")
             ElseIf frmEmail.IsValidEmail(m) = False Then
-                MsgBox("Please check the E-mail id", 0 + 0, "Invalid E-mail id")
+                MsgBox("Please check the E-mail id", vbOKOnly, "Invalid E-mail id")
             Else
                 Dim lcid As Long
                 Dim cName As String
@@ -46,9 +46,8 @@ Public Class frmPrint
                 Dim filename As String
 
                 lcid = Locale.GetSystemDefaultLCID()
-                ' 4098 fills the "Country" line and 4097 the "Locale Language" line of the file.
-                cName = Locale.GetUserLocaleInfo(lcid, 4098)
-                eName = Locale.GetUserLocaleInfo(lcid, 4097)
+                cName = Locale.GetUserLocaleInfo(lcid, LOCALE_SENGCOUNTRY)
+                eName = Locale.GetUserLocaleInfo(lcid, LOCALE_SENGLANGUAGE)
 
                 message1 = "Please copy and paste the information below in to the e-mail body.Please mention the Subject of the mail as Request for Activation Key For ITIL Foundation"
                 message2 = "and send the e-mail to cs@orders.example"
@@ -58,13 +57,12 @@ Public Class frmPrint
                 frmEmail.writefile(App_path1() & "\User\ProductCode.txt", message1 & vbCrLf & message2 & vbCrLf & message3 & vbCrLf & vbCrLf & "E-mail ID:" & m & vbCrLf & "Order Reference Number:" & w & vbCrLf & "Product ID:" & lblPid.Text & vbCrLf & "Country: " & cName & vbCrLf & "Locale Language: " & eName & vbCrLf & "File Path: " & filename)
                 Dim strcall As String
                 Dim Flag As Boolean
-                ' 4 asks Yes/No and 6 is the Yes result; on No the file is still written, just not
-                ' opened.
-                If MsgBox("Details written to file " & vbCrLf & App_path1() & "\User\ProductCode.txt" & vbCrLf & "Do you want to open file to view?", 4 + 0, "Print To File") = 6 Then
+                ' On No the file is still written, just not opened.
+                If MsgBox("Details written to file " & vbCrLf & App_path1() & "\User\ProductCode.txt" & vbCrLf & "Do you want to open file to view?", vbYesNo, "Print To File") = vbYes Then
                     Dim strfile As String
                     strfile = App_path1() & "\User\ProductCode.txt"
                     strcall = "notepad " & strfile
-                    Flag = Shell(strcall, 1)
+                    Flag = Shell(strcall, vbNormalFocus)
                 Else
                     Exit Sub
                 End If

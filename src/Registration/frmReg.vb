@@ -353,7 +353,7 @@ Error_H:
         Dim Myhost = System.Net.Dns.GetHostByName(Myhostname)
         textHostName = Myhost.HostName
         Dim sPID As String = GetProdID().ToString
-        lines = Replace(strTxt, Chr(10), Chr(13) & Chr(10))
+        lines = Replace(strTxt, vbLf, vbCrLf)
         strTextToSearch1 = Chr(34) & "productid" & Chr(34) & " value=0 size=" & Chr(34) & "30" & Chr(34)
         If InStr(lines, strTextToSearch1) Then
             textProductId = Chr(34) & "productid" & Chr(34) & " value=" & sPID & " size=" & Chr(34) & "30" & Chr(34)
