@@ -240,7 +240,7 @@ Public Class frmmode
         Next
         butnext_Click(butnext, New System.EventArgs)
     End Sub
-    Private Sub mnufinaexam_click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub mnufinalexam_click(ByVal sender As Object, ByVal e As EventArgs)
         rdoexammode.Checked = True
         rdofinalexam.Checked = True
         butnext_Click(butnext, New System.EventArgs)
@@ -422,13 +422,10 @@ Public Class frmmode
     End Sub
 
     Private Sub frmmode_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        Dim flag As Boolean = e.Cancel
-        Dim Closereason As CloseReason = e.CloseReason
         ' Only a user close sends the report here. Application.Exit raises FormClosing with
         ' ApplicationExitCall, so the report sent by mnuext_Click is not repeated.
-        If Closereason = CloseReason.UserClosing Then
+        If e.CloseReason = CloseReason.UserClosing Then
             Application.Exit()
-            e.Cancel = flag
             ' Any failure in the host lookup or the HTTP post is discarded, so closing continues
             ' without a network.
             Try
@@ -438,14 +435,12 @@ Public Class frmmode
                     Dim targetURI As New Uri("http://www.registration.example/myphp.php")
                     Dim request As HttpWebRequest = WebRequest.Create(targetURI)
 
-                    Dim szProductKey As String
-                    szProductKey = StrPid
                     Dim host As String = GetHostName()
                     Dim ipEntry As IPHostEntry = GetHostByName(host)
-                    Dim ipadd As String = ipEntry.HostName
+                    Dim hostname As String = ipEntry.HostName
                     ' The body is form-encoded: the product id from StrPid and this machine's host
                     ' name.
-                    Dim postdata As String = "productidvalue=" & szProductKey & "&hname=" & ipadd
+                    Dim postdata As String = "productidvalue=" & StrPid & "&hname=" & hostname
                     Dim buffer As Byte() = System.Text.Encoding.UTF8.GetBytes(postdata)
                     request.Method = WebRequestMethods.Http.Post
                     request.ContentType = "application/x-www-form-urlencoded"
@@ -565,12 +560,10 @@ Public Class frmmode
                 Dim targetURI As New Uri("http://www.registration.example/myphp.php")
                 Dim request As HttpWebRequest = WebRequest.Create(targetURI)
 
-                Dim szProductKey As String
-                szProductKey = StrPid
                 Dim host As String = GetHostName()
                 Dim ipEntry As IPHostEntry = GetHostByName(host)
-                Dim ipadd As String = ipEntry.HostName
-                Dim postdata As String = "productidvalue=" & szProductKey & "&hname=" & ipadd
+                Dim hostname As String = ipEntry.HostName
+                Dim postdata As String = "productidvalue=" & StrPid & "&hname=" & hostname
                 Dim buffer As Byte() = System.Text.Encoding.UTF8.GetBytes(postdata)
                 request.Method = WebRequestMethods.Http.Post
                 request.ContentType = "application/x-www-form-urlencoded"

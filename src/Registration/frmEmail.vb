@@ -147,9 +147,7 @@ Public Class frmEmail
 
                             Dim request As HttpWebRequest = WebRequest.Create(uri)
                             Dim postData As String
-                            Dim ProductName1 As String
-                            ProductName1 = frmReg.GetProdID().ToString()
-                            Dim ProdIdValue = ProductName1
+                            Dim ProdIdValue As String = frmReg.GetProdID()
 
                             Dim strhostname As String
 
@@ -161,10 +159,8 @@ Public Class frmEmail
 
                             postData = "productidvalue=" & ProdIdValue & "&hname=" & HostEntry.HostName
 
-                            Dim postData1 As String = postData
 
-
-                            Dim byteArray As Byte() = System.Text.Encoding.UTF8.GetBytes(postData1)
+                            Dim byteArray As Byte() = System.Text.Encoding.UTF8.GetBytes(postData)
 
                             request.Method = "POST"
                             request.ContentType = "application/x-www-form-urlencoded"
@@ -233,7 +229,7 @@ Public Class frmEmail
         Dim OrderID As String
         Dim ProductID As String
         Dim email As String
-        If Trim(doc.Url.ToString()) = Trim("http://www.activation.example/submit3.php") Then
+        If Trim(doc.Url.ToString()) = "http://www.activation.example/submit3.php" Then
             MsgBox("Please go to Online activation form and then use this option", MsgBoxStyle.Exclamation, "Fill the Form")
             Exit Sub
         End If
@@ -316,9 +312,7 @@ Public Class frmEmail
 
         If MsgBox("Details written to file " & vbCrLf & App_path1() & "\User\ProductCode.txt" & vbCrLf & "Do you want to open file to view?", MsgBoxStyle.YesNo, "Print To File") = MsgBoxResult.Yes Then
 
-            Dim filename As String = App_path1() & "\User\ProductCode.txt"
-
-            Dim pid As Boolean = Shell("notepad " + filename, vbNormalFocus)
+            Shell("notepad " + FilePath, vbNormalFocus)
         Else
 
         End If

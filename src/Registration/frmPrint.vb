@@ -55,14 +55,9 @@ Public Class frmPrint
                 ' The file also records its own full path under CommonApplicationData.
                 filename = App_path1() & "\User\ProductCode.txt"
                 frmEmail.writefile(App_path1() & "\User\ProductCode.txt", message1 & vbCrLf & message2 & vbCrLf & message3 & vbCrLf & vbCrLf & "E-mail ID:" & m & vbCrLf & "Order Reference Number:" & w & vbCrLf & "Product ID:" & lblPid.Text & vbCrLf & "Country: " & cName & vbCrLf & "Locale Language: " & eName & vbCrLf & "File Path: " & filename)
-                Dim strcall As String
-                Dim Flag As Boolean
                 ' On No the file is still written, just not opened.
                 If MsgBox("Details written to file " & vbCrLf & App_path1() & "\User\ProductCode.txt" & vbCrLf & "Do you want to open file to view?", vbYesNo, "Print To File") = vbYes Then
-                    Dim strfile As String
-                    strfile = App_path1() & "\User\ProductCode.txt"
-                    strcall = "notepad " & strfile
-                    Flag = Shell(strcall, vbNormalFocus)
+                    Shell("notepad " & filename, vbNormalFocus)
                 Else
                     Exit Sub
                 End If

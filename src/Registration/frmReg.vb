@@ -243,15 +243,14 @@ Error_H:
                     MsgBox("Activation Key is valid.Launching the full version", 0, "Launch full version")
                     Try
                         If NetworkInterface.GetIsNetworkAvailable() Then
-                            Dim MyTcpListener As System.IO.Stream = Nothing
+                            Dim stream As System.IO.Stream = Nothing
                             Dim objRequest As HttpWebRequest
                             ' We set our requested page address 
                             Dim pageAddress As New System.Uri("http://www.dalnofen.com/myphp.php")
                             ' This creates a request based on the page address 
                             objRequest = CType(WebRequest.Create(pageAddress), HttpWebRequest)
                             ' Our data for sending to the webpage 
-                            Product_Code = GetProdID().ToString
-                            Product_ID = Product_Code
+                            Product_ID = GetProdID()
                             Dim Myhostname = System.Net.Dns.GetHostName
                             Dim Myhost = System.Net.Dns.GetHostByName(Myhostname)
                             Dim Myhostname1 = Myhost.HostName
@@ -263,21 +262,21 @@ Error_H:
                             ' Set the content type of the data being posted. 
                             objRequest.ContentType = "application/x-www-form-urlencoded"
                             ' Get the request stream 
-                            MyTcpListener = objRequest.GetRequestStream()
+                            stream = objRequest.GetRequestStream()
                             ' Write the data to be posted to the Request Stream. 
-                            MyTcpListener.Write(byteArray, 0, byteArray.Length)
-                            MyTcpListener.Close()
+                            stream.Write(byteArray, 0, byteArray.Length)
+                            stream.Close()
 
                             'RESPONSE TO POST 
                             Dim objResponse As WebResponse = objRequest.GetResponse()
                             ' Get the response stream object. This is a stream of bytes from the page. 
-                            MyTcpListener = objResponse.GetResponseStream()
-                            Dim reader As New System.IO.StreamReader(MyTcpListener)
+                            stream = objResponse.GetResponseStream()
+                            Dim reader As New System.IO.StreamReader(stream)
                             Dim pageContent As String
                             pageContent = reader.ReadToEnd()
                             reader.Close()
                             ' Close them all down 
-                            MyTcpListener.Close()
+                            stream.Close()
                             objResponse.Close()
                         End If
                     Catch ex As Exception
@@ -352,7 +351,7 @@ Error_H:
         Dim Myhostname = System.Net.Dns.GetHostName
         Dim Myhost = System.Net.Dns.GetHostByName(Myhostname)
         textHostName = Myhost.HostName
-        Dim sPID As String = GetProdID().ToString
+        Dim sPID As String = GetProdID()
         lines = Replace(strTxt, vbLf, vbCrLf)
         strTextToSearch1 = Chr(34) & "productid" & Chr(34) & " value=0 size=" & Chr(34) & "30" & Chr(34)
         If InStr(lines, strTextToSearch1) Then
@@ -397,15 +396,14 @@ Error_H:
             Encrypt(ProductId, "ENCRYPTION_KEY_PLACEHOLDER", App_path1() & "\ITILFV3\user\PassFile.enc")
             Try
                 If NetworkInterface.GetIsNetworkAvailable() Then
-                    Dim MyTcpListener As System.IO.Stream = Nothing
+                    Dim stream As System.IO.Stream = Nothing
                     Dim objRequest As HttpWebRequest
                     ' We set our requested page address 
                     Dim pageAddress As New System.Uri("http://www.dalnofen.com/myphp.php")
                     ' This creates a request based on the page address 
                     objRequest = CType(WebRequest.Create(pageAddress), HttpWebRequest)
                     ' Our data for sending to the webpage 
-                    Dim sPID As String = GetProdID().ToString
-                    Dim Product_ID As String = sPID
+                    Dim Product_ID As String = GetProdID()
 
                     Dim Myhostname = System.Net.Dns.GetHostName
                     Dim Myhost = System.Net.Dns.GetHostByName(Myhostname)
@@ -419,21 +417,21 @@ Error_H:
                     ' Set the content type of the data being posted. 
                     objRequest.ContentType = "application/x-www-form-urlencoded"
                     ' Get the request stream 
-                    MyTcpListener = objRequest.GetRequestStream()
+                    stream = objRequest.GetRequestStream()
                     ' Write the data to be posted to the Request Stream. 
-                    MyTcpListener.Write(byteArray, 0, byteArray.Length)
-                    MyTcpListener.Close()
+                    stream.Write(byteArray, 0, byteArray.Length)
+                    stream.Close()
 
                     'RESPONSE TO POST 
                     Dim objResponse As WebResponse = objRequest.GetResponse()
                     ' Get the response stream object. This is a stream of bytes from the page. 
-                    MyTcpListener = objResponse.GetResponseStream()
-                    Dim reader As New StreamReader(MyTcpListener)
+                    stream = objResponse.GetResponseStream()
+                    Dim reader As New StreamReader(stream)
                     Dim pageContent As String
                     pageContent = reader.ReadToEnd()
                     reader.Close()
                     ' Close them all down 
-                    MyTcpListener.Close()
+                    stream.Close()
                     objResponse.Close()
                 End If
             Catch ex As Exception
@@ -461,7 +459,7 @@ Error_H:
             TextBox4.Enabled = False
         Else
             If MsgBox("Activation key Error contact support for assistance.Would you like to do manual activation now?", MsgBoxStyle.YesNo, "Activation Key Error") = MsgBoxResult.Yes Then
-                frmPrint.lblPid.Text = ProductId.ToString()
+                frmPrint.lblPid.Text = ProductId
                 frmPrint.Show()
                 Me.Hide()
             Else
@@ -471,7 +469,7 @@ Error_H:
         Exit Sub
 Not_Internet_connection:
         If MsgBox("you need internet connection to use this option.Would you like to do manual activation now?", MsgBoxStyle.YesNo, "No Internet Connection") = MsgBoxResult.Yes Then
-            frmPrint.lblPid.Text = ProductId.ToString()
+            frmPrint.lblPid.Text = ProductId
             frmPrint.Show()
             Me.Hide()
         Else
@@ -512,18 +510,17 @@ search_for_Key_sent:
                     If IsNotGuest Then
                         Try
                             If NetworkInterface.GetIsNetworkAvailable() Then
-                                Dim MyTcpListener As System.IO.Stream = Nothing
+                                Dim stream As System.IO.Stream = Nothing
                                 Dim objRequest As HttpWebRequest
                                 ' We set our requested page address 
                                 Dim pageAddress As New System.Uri("http://www.dalnofen.com/myphp.php")
                                 ' This creates a request based on the page address 
                                 objRequest = CType(WebRequest.Create(pageAddress), HttpWebRequest)
                                 ' Our data for sending to the webpage 
-                                Dim Posted_ID As String = Product_ID
                                 Dim Myhostname = System.Net.Dns.GetHostName
                                 Dim Myhost = System.Net.Dns.GetHostByName(Myhostname)
                                 Dim Myhostname1 = Myhost.HostName
-                                Dim postData As String = "productidvalue=" & Posted_ID & "&hname=" & Myhostname1
+                                Dim postData As String = "productidvalue=" & Product_ID & "&hname=" & Myhostname1
                                 ' Encode the POST data into a byte array. This is done to make the data into a more networkable form. 
                                 Dim byteArray As Byte() = Encoding.UTF8.GetBytes(postData)
                                 ' Change the method of WebRequest to POST. 
@@ -531,21 +528,21 @@ search_for_Key_sent:
                                 ' Set the content type of the data being posted. 
                                 objRequest.ContentType = "application/x-www-form-urlencoded"
                                 ' Get the request stream 
-                                MyTcpListener = objRequest.GetRequestStream()
+                                stream = objRequest.GetRequestStream()
                                 ' Write the data to be posted to the Request Stream. 
-                                MyTcpListener.Write(byteArray, 0, byteArray.Length)
-                                MyTcpListener.Close()
+                                stream.Write(byteArray, 0, byteArray.Length)
+                                stream.Close()
 
                                 'RESPONSE TO POST 
                                 Dim objResponse As WebResponse = objRequest.GetResponse()
                                 ' Get the response stream object. This is a stream of bytes from the page. 
-                                MyTcpListener = objResponse.GetResponseStream()
-                                Dim reader As New System.IO.StreamReader(MyTcpListener)
+                                stream = objResponse.GetResponseStream()
+                                Dim reader As New System.IO.StreamReader(stream)
                                 Dim pageContent As String
                                 pageContent = reader.ReadToEnd()
                                 reader.Close()
                                 ' Close them all down 
-                                MyTcpListener.Close()
+                                stream.Close()
                                 objResponse.Close()
                             End If
                         Catch ex As Exception
